@@ -106,7 +106,7 @@ Public Class Unroll3D_form
         ' Runs angstep times, e.g. 0, 12 … 348 for 30 steps. Each pass joins the previous profile
         ' to one taken one step further round, so the last strip ends at 360 degrees and closes
         ' the unroll.
-        For rotation_amount = 0 To 360 - nbit Step nbit
+        For rotation_amount = 0 To 360 - nbit / 2 Step nbit
 
             'draw poly -----------------------------------------------------------------------
             If showpoly = True Then
