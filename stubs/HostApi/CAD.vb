@@ -96,17 +96,18 @@ Namespace CamBam.CAD
     End Class
 
     Public Class SurfaceUtils
-        ' The surfaces selected in the active view become one surface, points closer than the tolerance
-        ' merged; it replaces them in the drawing and is selected.
+        ' The surfaces selected in the active view become one surface, points that round to the same
+        ' multiples of the tolerance merged; it replaces them in the drawing and is selected.
         Public Shared Sub JoinSurfaces(tolerance As Double)
             Dim view = UI.CamBamUI.MainUI.ActiveView, joined As New Surface, faces As New List(Of TriangleFace)
+            Dim merged As New Dictionary(Of Tuple(Of Double, Double, Double), Integer)
             For Each s In view.SelectedEntities.OfType(Of Surface)()
                 Dim index(s.Points.Count - 1) As Integer
                 For i = 0 To s.Points.Count - 1
-                    Dim q = s.Points(i)
-                    index(i) = joined.Points.FindIndex(Function(p) (p.X - q.X) ^ 2 + (p.Y - q.Y) ^ 2 + (p.Z - q.Z) ^ 2 < tolerance ^ 2)
-                    If index(i) < 0 Then
+                    Dim q = s.Points(i), key = Tuple.Create(Math.Round(q.X / tolerance), Math.Round(q.Y / tolerance), Math.Round(q.Z / tolerance))
+                    If Not merged.TryGetValue(key, index(i)) Then
                         index(i) = joined.Points.Count
+                        merged.Add(key, index(i))
                         joined.Points.Add(q)
                     End If
                 Next
