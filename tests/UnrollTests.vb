@@ -1,7 +1,4 @@
-Imports System.Reflection
-
 ' The plug-in as the host joins it: the host's drawing, MyPlugin.InitPlugin, the menu item, the dialog.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 Public Class UnrollTests
     Implements IDisposable
 

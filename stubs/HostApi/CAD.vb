@@ -1,7 +1,5 @@
 ' Stand-in for the host program's API (the real host can't be had here): the drawing, its entities and
 ' the geometry that the plug-in's result rests on, with only the members that the plug-in calls.
-Imports CamBam.Geom
-
 Namespace CamBam.CAD
     Public Enum Units
         Millimeters
