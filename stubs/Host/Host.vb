@@ -6,8 +6,10 @@ Public Module Host
         Dim top = Open(args), plugins = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins")
         ' What a plug-in needs is found beside it.
         AddHandler AppDomain.CurrentDomain.AssemblyResolve,
-            Function(sender, e) If(File.Exists(Path.Combine(plugins, New AssemblyName(e.Name).Name & ".dll")),
-                                   Assembly.LoadFrom(Path.Combine(plugins, New AssemblyName(e.Name).Name & ".dll")), Nothing)
+            Function(sender, e)
+                Dim dll = Path.Combine(plugins, New AssemblyName(e.Name).Name & ".dll")
+                Return If(File.Exists(dll), Assembly.LoadFrom(dll), Nothing)
+            End Function
         For Each dll In Directory.GetFiles(plugins, "*.dll")
             For Each t In Assembly.LoadFrom(dll).GetExportedTypes()
                 Dim init = t.GetMethod("InitPlugin", BindingFlags.Public Or BindingFlags.Static, Nothing, {GetType(CamBamUI).MakeByRefType()}, Nothing)
