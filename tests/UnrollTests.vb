@@ -88,7 +88,7 @@ Public Class UnrollTests
         Open("box.stl", "box.stl")
         Assert.Equal("select only one surface object", Click())
         Open()
-        CamBamUI.MainUI.ActiveView.Select({New PointList With {.Points = New Point3FArray From {New Point3F(0, 0, 0)}}.ToPolyline()})
+        CamBamUI.MainUI.ActiveView.Select({New Polyline})
         Assert.Equal("not a surface object", Click())
         Assert.Null(dialog)
     End Sub
