@@ -96,6 +96,7 @@ Public Class Unroll3D_form
 
         Dim pl As Polyline = New Polyline() 'create line
         Dim surf_collection As New System.Collections.ArrayList     'allocate collection of surfaces for grouping them later
+        Dim nb_entities As Integer = CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.Count  'entities in the drawing before the run
 
         'make the first profile path and calculate the rotation axis position
         pt_result1 = GenerateAxialPath(surface_object, zmin, ss, min, max, mypoint2, stp)
@@ -116,17 +117,17 @@ Public Class Unroll3D_form
             End If
 
             pt_result2 = GenerateAxialPath(surface_object, zmin, ss, min, max, mypoint2, stp)
-            If abort = True Then Exit Sub
+            If abort = True Then Exit For
 
             surf_result = MakeSurfFromPoints(pt_result1, pt_result2)
-            If abort = True Then Exit Sub
+            If abort = True Then Exit For
             If surf_result IsNot Nothing Then
                 CamBamUI.MainUI.ActiveView.CADFile.Add(surf_result)
                 surf_collection.Add(surf_result)
                 CamBamUI.MainUI.ActiveView.UpdateViewport()
             Else
                 CamBam.ThisApplication.AddLogMessage("surface is nothing")
-                Exit Sub
+                Exit For
             End If
 
             pt_result1.Points.Clear()
@@ -141,9 +142,17 @@ Public Class Unroll3D_form
             Application.DoEvents()
             If abort = True Then
                 CamBam.ThisApplication.AddLogMessage("Aborted")
-                Exit Sub
+                Exit For
             End If
         Next
+
+        'an aborted run, or one whose strip could not be built, turns the model back by all it was turned
+        '(nbit degrees for each rotaxis in mypoint2) and takes what it added out of the drawing
+        If abort = True Or surf_result Is Nothing Then
+            RotateModel(surface_object, mypoint2 / rotaxis * nbit, True)
+            CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.RemoveRange(nb_entities, CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.Count - nb_entities)
+            Exit Sub
+        End If
 
         'draw poly -----------------------------------------------------------------------
         If showpoly = True Then

@@ -53,6 +53,11 @@ Public Class UnrollTests
         Return CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities
     End Function
 
+    ' How far the model's points lie from where they were, across the Y axis.
+    Private Function Moved(model As Surface, before As Point3F()) As Double
+        Return model.Points.Zip(before, Function(p, q) Math.Abs(p.X - q.X) + Math.Abs(p.Z - q.Z)).Max()
+    End Function
+
     <Fact>
     Public Sub LoadAddsTheMenuItemWithMetricDefaults()
         Open()
@@ -130,7 +135,7 @@ Public Class UnrollTests
         Assert.Contains("Number of triangles: 560", log.ToString())
         Assert.Contains("Duration: ", log.ToString())
         Assert.Equal({"Rot3D_Path", model}, CamBamUI.MainUI.UndoBuffer.Items.Take(2))
-        Assert.InRange(model.Points.Zip(before, Function(p, q) Math.Abs(p.X - q.X) + Math.Abs(p.Z - q.Z)).Max(), 0, 0.000001)
+        Assert.InRange(Moved(model, before), 0, 0.000001)
         Assert.Equal(8, Entities().OfType(Of Polyline).Count(Function(p) Not p.Closed AndAlso p.Points.Count = 41))
         Dim result = Entities().OfType(Of Surface).Single(Function(s) s IsNot model), min, max As Point3F
         Assert.Equal(560, result.Faces.Length)
@@ -138,18 +143,32 @@ Public Class UnrollTests
         Assert.Equal({0, 0, 10}, {Math.Round(min.X, 6), min.Y, Math.Round(min.Z, 6)})
         Assert.Equal({Math.Round(50 * Math.PI, 6), 40, Math.Round(10 / Math.Cos((90 - 360 / 7) * Math.PI / 180), 6)},
                      {Math.Round(max.X, 6), max.Y, Math.Round(max.Z, 6)})
+
+        ' With Y max at Y min no strip can be built: the model is turned back and the run adds nothing.
+        Dim count = Entities().Count
+        CamBamUI.MainUI.ActiveView.Select({model})
+        Click()
+        Field("NumericUpDown_ymax").Value = 0
+        Field("Button_run").PerformClick()
+        Assert.Contains("surface is nothing", log.ToString())
+        Assert.Equal(count, Entities().Count)
+        Assert.InRange(Moved(model, before), 0, 0.000001)
     End Sub
 
     <Fact>
     Public Sub AbortStopsTheRunAndTheNextStartsAfresh()
         Open("box.stl")
+        Dim model = DirectCast(Entities()(0), Surface), before = model.Points.ToArray()
         Click()
+        Field("NumericUpDown_angstep").Value = 3600
         Using t As New Timer With {.Interval = 1, .Enabled = True}
-            AddHandler t.Tick, Sub() Field("Button_abort").PerformClick()
+            AddHandler t.Tick, Sub() If Entities().Count > 2 Then Field("Button_abort").PerformClick()
             Field("Button_run").PerformClick()
         End Using
         Assert.Contains("Aborted", log.ToString())
         Assert.DoesNotContain("Duration", log.ToString())
+        Assert.Same(model, Entities().Single())
+        Assert.InRange(Moved(model, before), 0, 0.000001)
         log.GetStringBuilder().Clear()
         Click()
         Field("Button_run").PerformClick()
