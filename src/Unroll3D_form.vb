@@ -368,9 +368,9 @@ Public Class Unroll3D_form
 
     Private Sub calc_nbtriangle()
         x_resol = ss * 2 * Math.PI / angstep
-        ' Fix truncates the Y span only, e.g. Y from 0 to 10.5 with step 0.5 gives 20 rows; at 30
-        ' angular steps that is 20*30*2 = 1200 triangles.
-        y_nb_face = Fix(max - min) / stp
+        ' One row for each step along Y, as GenerateAxialPath counts its points, e.g. Y from 0 to 10.5
+        ' with step 0.5 gives 21 rows; at 30 angular steps that is 21*30*2 = 1260 triangles.
+        y_nb_face = Fix((max - min) / stp)
 
         Label_resultX.Text = Format(x_resol, "0.####")
         Label_nbtriangles.Text = y_nb_face * angstep * 2

@@ -118,7 +118,7 @@ Public Class UnrollTests
         Enter("NumericUpDown_ymax", 40.5D)
         Enter("NumericUpDown_axialstepover", 0.5D)
         Assert.Equal("3.1416", Field("Label_resultX").Text)
-        Assert.Equal("9600", Field("Label_nbtriangles").Text)
+        Assert.Equal("9720", Field("Label_nbtriangles").Text)
     End Sub
 
     <Fact>
