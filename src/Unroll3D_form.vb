@@ -58,7 +58,7 @@ Public Class Unroll3D_form
     End Function
     Public Shared Sub unroll()
 
-        Dim rotation_amount, mypoint1, mypoint2 As Double
+        Dim rotation_amount, mypoint2 As Double
 
         ' A zero angstep would divide by zero, and a zero step would never advance the Y loop.
         If angstep <= 0 Then Exit Sub
@@ -202,9 +202,7 @@ Public Class Unroll3D_form
 
         Dim ldepth As Double
         Dim pointlist As New PointList
-        Dim x_off As Double = 0
         Dim z As Double
-        Dim fp As Boolean = False
         ' The point count is Fix((bound_end-bound_start)/stp)+1 and is the same for every call
         ' with equal bounds and step, which MakeSurfFromPoints needs to pair the two lists.
         For z = bound_start To bound_end Step stp
@@ -223,7 +221,7 @@ Public Class Unroll3D_form
             End If
 
 
-            pointlist.Add(flatpos + x_off, z, ldepth)
+            pointlist.Add(flatpos, z, ldepth)
             Application.DoEvents()
             If abort = True Then
                 CamBam.ThisApplication.AddLogMessage("Aborted")
@@ -248,13 +246,11 @@ Public Class Unroll3D_form
         'collect the points of both lists
         Dim p3f As Point3FArray = New Point3FArray()
         For Each p1 In pl1.Points
-            Dim p11 As Point3F = p1
-            p3f.Add(p11)
+            p3f.Add(p1)
         Next
 
         For Each p2 In pl2.Points
-            Dim p22 As Point3F = p2
-            p3f.Add(p22)
+            p3f.Add(p2)
         Next
 
         Dim face As New TriangleFace
