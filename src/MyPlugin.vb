@@ -10,7 +10,7 @@ Public Class MyPlugin
         ui.Menus.mnuPlugins.DropDownItems.Add(plugin)
     
         ' Units come once from the drawing active at load time.
-        Unroll3D_form.unit_in_use = CInt(CamBam.UI.CamBamUI.MainUI.ActiveView.CADFile.DrawingUnits)
+        Unroll3D_form.unit_in_use = CamBam.UI.CamBamUI.MainUI.ActiveView.CADFile.DrawingUnits
         ' Unit code 1 gets inch-sized defaults, a step of 1/64 = 0.015625; any other unit gets the
         ' metric-sized ones.
         If Unroll3D_form.unit_in_use = 1 Then
@@ -28,8 +28,7 @@ Public Class MyPlugin
         Unroll3D_form.abort = False
 
         ' get version
-        Dim _Fv As System.Diagnostics.FileVersionInfo = FileVersionInfo.GetVersionInfo(My.Application.Info.DirectoryPath & "\plugins\UnRoll.dll")
-        Unroll3D_form.version_number = _Fv.ProductVersion
+        Unroll3D_form.version_number = FileVersionInfo.GetVersionInfo(My.Application.Info.DirectoryPath & "\plugins\UnRoll.dll").ProductVersion
 
 
     End Sub
