@@ -58,18 +58,18 @@ Public Class Unroll3D_form
     End Function
     Public Shared Sub unroll()
 
-        Dim rotation_amount, mypoint2 As Double
+        Dim rotation_amount, flatpos As Double
 
         ' A zero angstep would divide by zero, and a zero step would never advance the Y loop.
         If angstep <= 0 Then Exit Sub
         If stp <= 0 Then Exit Sub
         If ss <= 0 Then Exit Sub
 
-        Dim nbit As Double = 360 / angstep
+        Dim step_angle As Double = 360 / angstep
         ' Degrees turned per step and X spacing between profiles, e.g. angstep 30, radius 25: 12
         ' degrees and 2*pi*25/30 ≈ 5.236 units, so the flat width is the stock circumference.
-        Dim rotaxis As Double = ss * 2 * Math.PI / angstep  'rotation axis each steps
-        mypoint2 = 0    'end point of the first profile surface 
+        Dim x_stepover As Double = ss * 2 * Math.PI / angstep  'X stepover between profiles
+        flatpos = 0    'end point of the first profile surface 
 
 
         'preparation pour undobuffer (pour que ctrl+Z refonctionne après l'outil)
@@ -99,15 +99,15 @@ Public Class Unroll3D_form
         Dim nb_entities As Integer = CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.Count  'entities in the drawing before the run
 
         'make the first profile path and calculate the rotation axis position
-        pt_result1 = GenerateAxialPath(surface_object, zmin, ss, min, max, mypoint2, stp)
+        pt_result1 = GenerateAxialPath(surface_object, zmin, ss, min, max, flatpos, stp)
         If abort = True Then Exit Sub
-        RotateModel(surface_object, nbit, False)
-        mypoint2 += rotaxis
+        RotateModel(surface_object, step_angle, False)
+        flatpos += x_stepover
 
         ' Runs angstep times, e.g. 0, 12 … 348 for 30 steps. Each pass joins the previous profile
         ' to one taken one step further round, so the last strip ends at 360 degrees and closes
         ' the unroll.
-        For rotation_amount = 0 To 360 - nbit / 2 Step nbit
+        For rotation_amount = 0 To 360 - step_angle / 2 Step step_angle
 
             'draw poly -----------------------------------------------------------------------
             If showpoly = True Then
@@ -116,7 +116,7 @@ Public Class Unroll3D_form
                 CamBamUI.MainUI.ActiveView.CADFile.Add(pl)
             End If
 
-            pt_result2 = GenerateAxialPath(surface_object, zmin, ss, min, max, mypoint2, stp)
+            pt_result2 = GenerateAxialPath(surface_object, zmin, ss, min, max, flatpos, stp)
             If abort = True Then Exit For
 
             surf_result = MakeSurfFromPoints(pt_result1, pt_result2)
@@ -134,8 +134,8 @@ Public Class Unroll3D_form
             pt_result1.CloneFrom(pt_result2)
 
 
-            RotateModel(surface_object, nbit, False)
-            mypoint2 += rotaxis
+            RotateModel(surface_object, step_angle, False)
+            flatpos += x_stepover
 
             ' Everything runs on the UI thread; the Abort button's click is only handled while
             ' DoEvents pumps messages here and in the probing loops.
@@ -147,9 +147,9 @@ Public Class Unroll3D_form
         Next
 
         'an aborted run, or one whose strip could not be built, turns the model back by all it was turned
-        '(nbit degrees for each rotaxis in mypoint2) and takes what it added out of the drawing
+        '(step_angle degrees for each x_stepover in flatpos) and takes what it added out of the drawing
         If abort = True Or surf_result Is Nothing Then
-            RotateModel(surface_object, mypoint2 / rotaxis * nbit, True)
+            RotateModel(surface_object, flatpos / x_stepover * step_angle, True)
             CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.RemoveRange(nb_entities, CamBamUI.MainUI.ActiveView.CADFile.ActiveLayer.Entities.Count - nb_entities)
             Exit Sub
         End If
@@ -163,7 +163,7 @@ Public Class Unroll3D_form
 
         'rotate back the position to the initial state
         'if 3.79 multiply angstep by -1 
-        RotateModel(surface_object, nbit, True)
+        RotateModel(surface_object, step_angle, True)
 
 
         'join all created surfaces in a group (decifer the whole thing as we end the tool in the same place as we started) 
